@@ -1,0 +1,55 @@
+Partial Class FormMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents treeShinki As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents treeFolder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents treeFold As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents treeExpand As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents treeUpdate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents treeAllUpdate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents treeAllKidoku As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents treeDel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents treeRename As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents treeProperty As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents treeSp1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents treeSp2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents treeInvalid As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents treeSp3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents treeSp4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ImageList_Grid As System.Windows.Forms.ImageList
+    Friend WithEvents ContextMenuStrip_Grid As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents gridKidoku As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents gridMidoku As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GridSp1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents gridMarkOn1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents gridMarkOff As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GridSp2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents gridDel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents treeValid As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer_Upd As System.Windows.Forms.Timer
+    Friend WithEvents ImageList_Menu As System.Windows.Forms.ImageList
+    Friend WithEvents tsmenuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuShinkiFeed As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents sp5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmenuImport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuExport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents sp6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmenuSiteDel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuRename As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuProperty As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents sp7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmenuQuit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuEdit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuFind As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents sp9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmenuCut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuPaste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents sp10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmenuSelectAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuMaximum As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents sp13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmenuUpdate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuUpdAll As System.Windows.Forms.ToolStripMenuItem
+End Class

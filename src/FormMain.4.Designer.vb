@@ -1,0 +1,52 @@
+Partial Class FormMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tsbtnExtBrowser As System.Windows.Forms.ToolStripButton
+    Friend WithEvents webAds As System.Windows.Forms.WebBrowser
+    Friend WithEvents tsmenuSPZoomIn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuSPZoomOut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuSPPageUp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuSPPageDown As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents webSpare As System.Windows.Forms.WebBrowser
+    Friend WithEvents gridMarkOn2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents gridMarkOn3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents gridMarkOn4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents gridMarkOn5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbtnUpdAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmenuFolder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msg_sp6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmenuItemDel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuMarkOn1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuMarkOn2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuMarkOn3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuMarkOn4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuMarkOn5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuMarkOff As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbtnAutoScroll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtnFolderSel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TimerAds As System.Windows.Forms.Timer
+    Friend WithEvents brs_sp4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmenuSaveHtml As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmenuSaveMht As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbtnZoomIn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtnZoomOut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtnZoom100 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtnSaveHtml As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtnSaveMht As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtnOpenExtBrowser As System.Windows.Forms.ToolStripButton
+    Friend WithEvents brs_sp5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmenuOpenExtBrowser As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbtnOption As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TimerThread As System.Windows.Forms.Timer
+    Friend WithEvents gridMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GridSp3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents msg_sp5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmenuMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbtnOpenItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtn_Sp1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbtn_Sp2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbtn_Sp3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbtn_Sp4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbtn_Sp5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbtn_Sp6 As System.Windows.Forms.ToolStripSeparator
+End Class
