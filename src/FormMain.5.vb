@@ -10,7 +10,7 @@ Partial Public Class FormMain
     '----------------------------------------------------------------------
     '  更新履歴ツリー作成
     '----------------------------------------------------------------------
-    Public Sub subOldTreeView( _
+    Public Sub subTreeView( _
         ByVal strFolderName As String, _
         ByVal strSiteName As String _
         )
@@ -18,6 +18,8 @@ Partial Public Class FormMain
             If strFolderName = "" Then
                 strFolderName = "購読"
             End If
+            TreeView.Font = New Font(TreeView.Font.FontFamily, CSng(htConfig("Tree_Font_Size")))
+            TreeView.ItemHeight = CInt(htConfig("Tree_Item_Height"))
             TreeView.Nodes.Clear()
             TreeView.Nodes.Add(New TreeNode("購読", 3, 3))
 
@@ -110,7 +112,7 @@ Partial Public Class FormMain
             Next
 
         Catch ex As Exception
-            subErrorMessage("FormMain/subOldTreeView", ex)
+            subErrorMessage("FormMain/subTreeView", ex)
         End Try
     End Sub
 

@@ -173,7 +173,8 @@ Partial Public Class FormMain
                     strUpdFolder(1) = fncNodeHead(TreeView.SelectedNode.Parent.Text)
                 End If
             End If
-            intUpdMax = 1
+            ' Only an enabled feed (icon 1) is queued; with none the update run just ends.
+            intUpdMax = If(nodUpdNode(1) Is Nothing, 0, 1)
             Timer_Upd.Enabled = True
         End If
     End Sub

@@ -499,6 +499,9 @@ Partial Public Class FormMain
         Dim strCallTime As String = Format(CDate(DateTime.Now.ToString), "yyyy/MM/dd HH:mm:ss")
 #End Region
 
+        ' An empty queue has nothing to hand out, so the run goes straight to finishing.
+        If intUpdPointer > intUpdMax Then intUpdFlag = 0
+
         ' すべて更新の場合、更新している場合
         If intUpdFlag = 1 And intUpdWorkFlag = 0 Then
             ' intUpdWorkFlag keeps a second tick from starting this body while the loop is still

@@ -382,7 +382,7 @@ Partial Class FormMain
         Me.DataGridView.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.DataGridView.ColumnHeadersHeight = 25
         Me.DataGridView.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.DataGridView.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colImageRead, Me.colImageMark, Me.colTitle, Me.colPubDate, Me.colSiteName, Me.colAuthor, Me.colCategory, Me.colItemNo, Me.colReadFlag, Me.colMarkFlag, Me.colItemUrl, Me.colExcerpt, Me.colHtml, Me.colMemo, Me.colRegDate, Me.colModDate, Me.colFolder, Me.colDBName, Me.colReadOrgFlag, Me.colMarkOrgFlag})
+        Me.DataGridView.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colImageRead, Me.colImageMark, Me.colTitle, Me.colPubDate, Me.colSiteName, Me.colItemNo, Me.colReadFlag, Me.colMarkFlag, Me.colAuthor, Me.colCategory, Me.colItemUrl, Me.colExcerpt, Me.colHtml, Me.colMemo, Me.colRegDate, Me.colModDate, Me.colFolder, Me.colDBName, Me.colReadOrgFlag, Me.colMarkOrgFlag})
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle2.Font = New System.Drawing.Font("MS UI Gothic", 9.216!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))

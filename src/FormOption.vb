@@ -197,13 +197,13 @@ Public Class FormOption
         If chkSelectOpen.Checked = True Then htConfig("Select_Open") = 1
         Call FormMain.subSelectOpen(htConfig("Select_Open"))
 
+        ' 外部ブラウザのパス
+        htConfig("ExtBrowser_Path") = txtExternalBrowser.Text
+
         ' 外部ブラウザを使用する
         htConfig("ExtBrowser") = 0
         If chkExternalBrowser.Checked = True Then htConfig("ExtBrowser") = 1
         Call FormMain.subExternalBrowser(htConfig("ExtBrowser"))
-
-        ' 外部ブラウザのパス
-        htConfig("ExtBrowser_Path") = txtExternalBrowser.Text
 
         ' 自動更新
         htConfig("Auto_Update") = 0

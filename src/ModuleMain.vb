@@ -1974,9 +1974,9 @@ Module ModuleMain
         ' Values other than 0 and 1 leave the menu state as it is.
         Select Case htConfig("Next_Item")
             Case 0
-                Call FormMain.tsmenuNextSelUnread_Click(Nothing, Nothing)
-            Case 1
                 Call FormMain.tsmenuNextSelRow_Click(Nothing, Nothing)
+            Case 1
+                Call FormMain.tsmenuNextSelUnread_Click(Nothing, Nothing)
         End Select
         Select Case htConfig("Folder_Selection")
             Case 0
