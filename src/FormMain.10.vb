@@ -11,7 +11,7 @@ Partial Public Class FormMain
 #Region "起動"
     Private Sub FormMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         strAppName = My.Application.Info.Title
-        strDirBase = Application.StartupPath
+        strDirBase = My.Application.Info.DirectoryPath
         strDirData = strDirBase & "\db"
         strDirHtml = strDirBase & "\html"
         strDirMht = strDirBase & "\mht"

@@ -18,7 +18,7 @@ Public Class FormShinki
     Private Sub FormShinki_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'クリップボードから一行取り込む
         Dim iData As IDataObject = Clipboard.GetDataObject()
-        If iData.GetDataPresent(DataFormats.Text) Then
+        If iData IsNot Nothing AndAlso iData.GetDataPresent(DataFormats.Text) Then
             Dim tmp As String = CType(iData.GetData(DataFormats.Text), String)
             ' Clipboard text is copied in only if it contains "http". Otherwise the box stays
             ' empty.
