@@ -378,6 +378,13 @@ Partial Public Class FormMain
             dgrRow.Cells(6).Value = 0
             Dim strKey As String = (dgrRow.Cells(16).Value & "\" & dgrRow.Cells(17).Value).Trim("\")
             htKidoku(strKey) = htKidoku(strKey) & dgrRow.Cells(5).Value & ","
+            ' The tree's unread counts of the item's feed and of the node above it drop at once.
+            Dim nodFeed As TreeNode = TreeView.SelectedNode
+            If nodFeed.ImageIndex >= 3 Then nodFeed = nodFeed.Nodes.Cast(Of TreeNode).First(Function(n) fncNodeHead(n.Text) & ".db" = dgrRow.Cells(17).Value)
+            For Each nodCount As TreeNode In New TreeNode() {nodFeed, nodFeed.Parent}
+                Dim intCount As Integer = fncNodeMidoku(nodCount.Text) - 1
+                nodCount.Text = fncNodeHead(nodCount.Text) & If(intCount > 0, " (" & intCount & ")", "")
+            Next
         End If
         If htConfig("Select_Open") = 1 Then
             Call tsmenuOpenItem_Click(Nothing, Nothing)

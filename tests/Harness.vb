@@ -1,4 +1,5 @@
 Imports System.Collections.Concurrent
+Imports System.Data
 Imports System.Data.SQLite
 Imports System.Net
 Imports System.Net.Sockets
@@ -227,7 +228,7 @@ Public Class LocalServer
         Return "<?xml version=""1.0"" encoding=""utf-8""?>" & vbLf & "<rss version=""2.0"">" & vbLf & "<channel>" & vbLf &
             "<title>" & site & "</title>" & vbLf & "<link>" & Root & site & "</link>" & vbLf & "<description>" & site & "</description>" & vbLf &
             String.Concat(titles.Select(Function(t, i) "<item>" & vbLf & "<title>" & t & "</title>" & vbLf & "<link>" & Root & "pages/" & t & "</link>" & vbLf &
-                "<description>About " & t & "</description>" & vbLf & "<pubDate>Mon, 0" & (i + 1) & " Dec 2026 10:00:00 GMT</pubDate>" & vbLf & "</item>" & vbLf)) &
+                "<description>About " & t & "</description>" & vbLf & "<pubDate>2026-12-0" & (i + 1) & " 10:00:00</pubDate>" & vbLf & "</item>" & vbLf)) &
             "</channel>" & vbLf & "</rss>" & vbLf
     End Function
 
