@@ -117,6 +117,27 @@ Public Class FeedTreeTests
     End Sub
 
     <Fact>
+    Public Sub TreeMenuOffersWhatFitsTheSelectedNode()
+        Using server As New LocalServer
+            server("/a.xml") = server.Rss20("Alpha", "A1")
+            Run(Sub()
+                    Dim opened = Function(head As String) As String
+                                     SelectNode(head)
+                                     Main.ContextMenuStrip_Tree.Show(Main.TreeView, Drawing.Point.Empty)
+                                     Dim enabled = String.Join(" ", {Main.treeFolder, Main.treeValid, Main.treeInvalid, Main.treeDel, Main.TreeOptimize}.Where(Function(i) i.Enabled).Select(Function(i) i.Name))
+                                     Main.ContextMenuStrip_Tree.Close()
+                                     Return enabled
+                                 End Function
+                    Subscribe(server.Root & "a.xml")
+                    Assert.Equal("treeFolder", opened("購読"))
+                    Assert.Equal("treeFolder treeInvalid treeDel TreeOptimize", opened("Alpha"))
+                    Main.treeInvalid.PerformClick()
+                    Assert.Equal("treeFolder treeValid treeDel TreeOptimize", opened("Alpha"))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OptimizeLeavesAReadableFeedDatabase()
         Using server As New LocalServer
             server("/a.xml") = server.Rss20("Alpha", "A1", "A2")

@@ -33,6 +33,31 @@ Public Class ItemListTests
                     Assert.Equal(0L, Query("db/Alpha.db", "SELECT ReadFlag FROM tItem WHERE Title='A1'"))
                     Assert.Equal(1L, Query("db/Alpha.db", "SELECT ReadFlag FROM tItem WHERE Title='A2'"))
                     Assert.Equal("Alpha (1)", Node("Alpha").Text)
+                    SelectNode("Alpha")
+                    Main.tsbtnSelectOpen.PerformClick()
+                    Choose("A1")
+                    Assert.Equal(server.Root & "pages/A1", Main.txtWebUrl.Text)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RightClickOpensTheListMenuWithRowItemsOnlyWhenThereAreRows()
+        Using server As New LocalServer
+            server("/a.xml") = server.Rss20("Alpha", "A1")
+            Run(Sub()
+                    Dim rightClick = Sub()
+                                         GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main.DataGridView, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+                                         Pump()
+                                     End Sub
+                    rightClick()
+                    Assert.True(Main.ContextMenuStrip_Grid.Visible)
+                    Assert.False(Main.gridKidoku.Enabled)
+                    Main.ContextMenuStrip_Grid.Close()
+                    SubscribeAndSelect(server, "a.xml", "Alpha")
+                    rightClick()
+                    Assert.True(Main.gridDel.Enabled)
+                    Main.ContextMenuStrip_Grid.Close()
                 End Sub)
         End Using
     End Sub
