@@ -23,15 +23,14 @@ Public Class FeedTreeTests
     <Fact>
     Public Sub FolderIsMadeUnderTheGivenNameAndATakenNameIsRefused()
         Run(Sub()
-                For Each attempt In {1, 2}
-                    Expect(Sub(dlg)
-                               dlg.Controls.OfType(Of TextBox).First.Text = "News"
-                               Click(dlg, "OK")
-                           End Sub)
-                    If attempt = 2 Then Expect(Sub(dlg) Click(dlg, "OK"))
-                    Main.treeFolder.PerformClick()
-                    Pump()
-                Next
+                MakeFolder("News")
+                ' A taken name is refused with a message.
+                Expect(Sub(dlg)
+                           dlg.Controls.OfType(Of TextBox).First.Text = "News"
+                           Click(dlg, "OK")
+                       End Sub)
+                Expect(Sub(dlg) Click(dlg, "OK"))
+                Main.treeFolder.PerformClick()
                 Assert.True(Directory.Exists("db/News"))
                 Assert.Equal(1, Main.TreeView.Nodes(0).Nodes.Count)
                 Assert.Equal(3, Node("News").ImageIndex)

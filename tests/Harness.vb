@@ -167,6 +167,16 @@ Public Module Harness
         WaitForUpdate()
     End Sub
 
+    ''' <summary>Makes a folder through the menu, answering its name box.</summary>
+    Public Sub MakeFolder(ByVal name As String)
+        Expect(Sub(dlg)
+                   dlg.Controls.OfType(Of TextBox).First.Text = name
+                   Click(dlg, "OK")
+               End Sub)
+        Main.tsmenuFolder.PerformClick()
+        Pump()
+    End Sub
+
     Public Sub SelectNode(ByVal head As String)
         Main.TreeView.SelectedNode = Node(head)
         Pump()

@@ -210,11 +210,7 @@ Public Class ItemListTests
             server("/a.xml") = server.Rss20("Alpha", "A1", "A2")
             server("/b.xml") = server.Rss20("Beta", "B1")
             Run(Sub()
-                    Expect(Sub(dlg)
-                               dlg.Controls.OfType(Of TextBox).First.Text = "News"
-                               Click(dlg, "OK")
-                           End Sub)
-                    Main.tsmenuFolder.PerformClick()
+                    MakeFolder("News")
                     For Each feed In {"a.xml", "b.xml"}
                         SelectNode("News")
                         Subscribe(server.Root & feed)

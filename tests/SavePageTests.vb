@@ -12,14 +12,12 @@ Public Class SavePageTests
         End Using
     End Sub
 
-    Private Shared Sub SelectItem(ByVal title As String)
-        Subscribe(LocalServerRoot & "a.xml")
+    Private Shared Sub SelectItem(ByVal server As LocalServer, ByVal title As String)
+        Subscribe(server.Root & "a.xml")
         SelectNode("Alpha")
         Main.DataGridView.ClearSelection()
         Row(title).Selected = True
     End Sub
-
-    Private Shared LocalServerRoot As String
 
     Private Shared Sub WaitForSaves()
         WaitUntil(Function() Not Main.TimerThread.Enabled)
@@ -29,9 +27,8 @@ Public Class SavePageTests
     Public Sub SaveAsHtmlWritesThePageUnderTheNameRuleWithoutScripts()
         Using server As New LocalServer
             ServePage(server)
-            LocalServerRoot = server.Root
             Run(Sub()
-                    SelectItem("A1")
+                    SelectItem(server, "A1")
                     htConfig("Mht_Remove_Script") = 1
                     Main.tsbtnSaveHtml.PerformClick()
                     WaitForSaves()
@@ -46,9 +43,8 @@ Public Class SavePageTests
     Public Sub SaveAsMhtWritesThePageAndItsFilesAsParts()
         Using server As New LocalServer
             ServePage(server)
-            LocalServerRoot = server.Root
             Run(Sub()
-                    SelectItem("A1")
+                    SelectItem(server, "A1")
                     Main.tsmenuSaveMht.PerformClick()
                     WaitForSaves()
                     Dim mht = File.ReadAllText("mht/2026-12-01_0_Alpha_A1.mht")
@@ -64,9 +60,8 @@ Public Class SavePageTests
     Public Sub MarkingSavesMhtWhenThatMarkIsEnabled()
         Using server As New LocalServer
             ServePage(server)
-            LocalServerRoot = server.Root
             Run(Sub()
-                    SelectItem("A1")
+                    SelectItem(server, "A1")
                     htConfig("Mark_Mht") = 1
                     htConfig("Mht_Mark") = "0/0/1/0/0"
                     Main.tsmenuMarkOn3.PerformClick()
@@ -81,9 +76,8 @@ Public Class SavePageTests
     Public Sub APageThatCannotBeFetchedLeavesNoFile()
         Using server As New LocalServer
             ServePage(server)
-            LocalServerRoot = server.Root
             Run(Sub()
-                    SelectItem("A2")
+                    SelectItem(server, "A2")
                     htConfig("Mht_Suppress_Error") = 1
                     Main.tsmenuSaveHtml.PerformClick()
                     WaitForSaves()
