@@ -95,6 +95,7 @@ Partial Public Class FormMain
         Dim strFolder As String
         Dim strDbName As String
         Dim strFolder1 As String = ""
+        Dim strTemp As String = System.IO.Path.GetTempPath() & "feedman_temp.db"
 
         If TreeView.SelectedNode.ImageIndex < 3 AndAlso TreeView.SelectedNode.Level <> 1 Then
             strFolder1 = fncNodeHead(TreeView.SelectedNode.Parent.Text)
@@ -110,7 +111,7 @@ Partial Public Class FormMain
         strCommand = strDirBase & "\sqlite3.exe"
 
         Try
-            System.IO.File.Copy(strFolder & "\" & strDbName, "C:\feedman_temp.db", True)
+            System.IO.File.Copy(strFolder & "\" & strDbName, strTemp, True)
         Catch ex As Exception
             MessageBox.Show("DBファイルの最適化が実行できませんでした。" & vbCrLf & _
                             "Feedman.exeファイルのプロパティで管理者としてプログラムを実行するように設定してください。", _
@@ -122,20 +123,20 @@ Partial Public Class FormMain
         PsI.CreateNoWindow = True
         PsI.UseShellExecute = False
         PsI.RedirectStandardOutput = True
-        PsI.Arguments = """" & "C:\feedman_temp.db" & """" & " vacuum"
+        PsI.Arguments = """" & strTemp & """" & " vacuum"
 
         Proc = System.Diagnostics.Process.Start(PsI)
         Dim strResult As String
         strResult = Proc.StandardOutput.ReadToEnd()
 
-        PsI.Arguments = """" & "C:\feedman_temp.db" & """" & " reindex"
+        PsI.Arguments = """" & strTemp & """" & " reindex"
 
         Proc = System.Diagnostics.Process.Start(PsI)
         Dim strResult2 As String
         strResult2 = Proc.StandardOutput.ReadToEnd()
 
-        System.IO.File.Copy("C:\feedman_temp.db", strFolder & "\" & strDbName, True)
-        System.IO.File.Delete("C:\feedman_temp.db")
+        System.IO.File.Copy(strTemp, strFolder & "\" & strDbName, True)
+        System.IO.File.Delete(strTemp)
 
         MessageBox.Show(strDbName & "ファイルを最適化しました。", "DBファイルの最適化", MessageBoxButtons.OK, MessageBoxIcon.None _
         , MessageBoxDefaultButton.Button1)

@@ -90,12 +90,17 @@ Public Module Harness
             If answers.Count > 0 Then
                 answers.Dequeue()(dlg)
             Else
-                Dim message = dlg.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                problems.Add("unexpected dialog: " & dlg.Text & " " & If(message?.GetValue(dlg), ""))
+                problems.Add("unexpected dialog: " & dlg.Text & " " & MessageText(dlg))
                 dlg.Close()
             End If
         Next
     End Sub
+
+    ''' <summary>The text of a MessageBox (Mono's message form keeps it in a field); "" for other dialogs.</summary>
+    Public Function MessageText(ByVal dlg As Form) As String
+        Dim message = dlg.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return If(message?.GetValue(dlg), "")
+    End Function
 
     Public Sub Pump()
         For i = 1 To 5
