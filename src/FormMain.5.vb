@@ -28,7 +28,7 @@ Partial Public Class FormMain
                 Dim strDirName As String = IO.Path.GetFileName(strDir)
                 Dim strNodeKey As String = strDirName
                 Dim strNodeName As String = strNodeKey
-                Dim Font1 As Font = New Font(SystemFonts.DefaultFont, FontStyle.Bold)
+                Dim Font1 As Font = New Font(SystemFonts.DefaultFont.FontFamily, CSng(htConfig("Tree_Font_Size")), FontStyle.Bold)
                 TreeView.Nodes(0).Nodes.Add(strDirName, strNodeName, 3, 3)
                 TreeView.Nodes(0).Nodes(strDirName).NodeFont = Font1
             Next
@@ -46,7 +46,7 @@ Partial Public Class FormMain
                     Else
                         strNodeName = strFileName.Replace(".db", "")
                     End If
-                    Dim Font1 As Font = New Font(SystemFonts.DefaultFont, FontStyle.Bold)
+                    Dim Font1 As Font = New Font(SystemFonts.DefaultFont.FontFamily, CSng(htConfig("Tree_Font_Size")), FontStyle.Bold)
                     TreeView.Nodes(0).Nodes.Add(strFileName, strNodeName, intImageIndex, intImageIndex)
                     TreeView.Nodes(0).Nodes(strFileName).NodeFont = Font1
                 End If
@@ -69,7 +69,7 @@ Partial Public Class FormMain
                             Else
                                 strNodeName = strFileName.Replace(".db", "")
                             End If
-                            Dim Font1 As Font = New Font(SystemFonts.DefaultFont, FontStyle.Bold)
+                            Dim Font1 As Font = New Font(SystemFonts.DefaultFont.FontFamily, CSng(htConfig("Tree_Font_Size")), FontStyle.Bold)
                             TreeView.Nodes(0).Nodes(i).Nodes.Add(strFileName, strNodeName, intImageIndex, intImageIndex)
                             TreeView.Nodes(0).Nodes(i).Nodes(strFileName).NodeFont = Font1
                         End If
@@ -107,7 +107,7 @@ Partial Public Class FormMain
                         TreeView.SelectedNode = nodeTemp
                     End If
                     If Not nodeTemp.Text.Contains(" (") Then _
-                        nodeTemp.NodeFont = New Font(SystemFonts.DefaultFont, FontStyle.Regular)
+                        nodeTemp.NodeFont = New Font(SystemFonts.DefaultFont.FontFamily, CSng(htConfig("Tree_Font_Size")), FontStyle.Regular)
                 End If
             Next
 

@@ -72,19 +72,31 @@ Public Class BrowserPaneTests
     End Sub
 
     <Fact>
-    Public Sub OptionsKeepTheExternalBrowserTickedWithItsPath()
-        Run(Sub()
-                Dim script = RecordingBrowser()
-                Expect(Sub(dlg)
-                           Dim options = CType(dlg, FormOption)
-                           options.chkExternalBrowser.Checked = True
-                           options.txtExternalBrowser.Text = script
-                           Click(dlg, "OK")
-                       End Sub)
-                Main.tsbtnOption.PerformClick()
-                Assert.Equal(1, CInt(htConfig("ExtBrowser")))
-                Assert.Equal(script, htConfig("ExtBrowser_Path"))
-            End Sub)
+    Public Sub OptionsKeepTheExternalBrowserTickedWithItsPathAndSizeEveryTreeNode()
+        Using server As New LocalServer
+            server("/a.xml") = server.Rss20("Alpha", "A1")
+            server("/b.xml") = server.Rss20("Beta", "B1")
+            Run(Sub()
+                    Subscribe(server.Root & "a.xml")
+                    MakeFolder("News")
+                    SelectNode("News")
+                    Subscribe(server.Root & "b.xml")
+                    Dim script = RecordingBrowser()
+                    Expect(Sub(dlg)
+                               Dim options = CType(dlg, FormOption)
+                               options.chkExternalBrowser.Checked = True
+                               options.txtExternalBrowser.Text = script
+                               options.txtTreeFontSize.Text = "14"
+                               Click(dlg, "OK")
+                           End Sub)
+                    Main.tsbtnOption.PerformClick()
+                    Assert.Equal(1, CInt(htConfig("ExtBrowser")))
+                    Assert.Equal(script, htConfig("ExtBrowser_Path"))
+                    For Each head In {"購読", "Alpha", "News", "Beta"}
+                        Assert.Equal(14.0F, If(Node(head).NodeFont, Main.TreeView.Font).Size)
+                    Next
+                End Sub)
+        End Using
     End Sub
 
     <Fact>
