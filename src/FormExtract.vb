@@ -21,6 +21,7 @@ Public Class FormExtract
         Else
             chkTargetMemo.Checked = False
         End If
+        If Not (chkTargetTitle.Checked Or chkTargetExcerpt.Checked Or chkTargetMemo.Checked) Then chkTargetTitle.Checked = True
 
         '対象サイト
         txtScope.Text = ""

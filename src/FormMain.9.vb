@@ -410,7 +410,7 @@ Partial Public Class FormMain
     ''' Header clicks only (RowIndex -1). Columns 18 and 19 are looked up by position, so reordering
     ''' the grid columns changes which data is sorted.
     ''' </summary>
-    Private Sub DataGridView_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView.CellContentClick
+    Private Sub DataGridView_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView.ColumnHeaderMouseClick
         If e.ColumnIndex = 0 And e.RowIndex = -1 Then
             ' The grid is reloaded through the tree handler before sorting, so
             ' TreeView_AfterSelect must accept Nothing arguments.

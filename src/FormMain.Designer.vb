@@ -410,7 +410,7 @@ Partial Class FormMain
         Me.colImageRead.Name = "colImageRead"
         Me.colImageRead.ReadOnly = True
         Me.colImageRead.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
-        Me.colImageRead.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
+        Me.colImageRead.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         Me.colImageRead.ToolTipText = "未読"
         Me.colImageRead.Width = 30
         '
@@ -420,7 +420,7 @@ Partial Class FormMain
         Me.colImageMark.Name = "colImageMark"
         Me.colImageMark.ReadOnly = True
         Me.colImageMark.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
-        Me.colImageMark.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
+        Me.colImageMark.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         Me.colImageMark.ToolTipText = "マーク"
         Me.colImageMark.Width = 30
         '

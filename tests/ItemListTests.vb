@@ -172,7 +172,6 @@ Public Class ItemListTests
                     Main.tsbtnExtract.PerformClick()
                     Dim extract = Application.OpenForms.OfType(Of FormExtract).Single
                     extract.txtKeyword.Text = "APPLE"
-                    extract.chkTargetTitle.Checked = True
                     extract.btnOk.PerformClick()
                     Assert.Equal({"Apple pie", "Apple tart"}, Main.DataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(2).Value)).OrderBy(Function(t) t).ToArray)
                 End Sub)
@@ -232,18 +231,32 @@ Public Class ItemListTests
     End Sub
 
     <Fact>
-    Public Sub ClickOnTheReadHeaderSortsUnreadFirst()
+    Public Sub ClickOnTheReadOrMarkHeaderSortsUnreadOrMarkedFirst()
         Using server As New LocalServer
             server("/a.xml") = server.Rss20("Alpha", "A1", "A2", "A3")
             Run(Sub()
                     SubscribeAndSelect(server, "a.xml", "Alpha")
+                    ' A left click on a column's header, as the mouse gives it to the grid.
+                    Dim clickHeader = Sub(column As Integer)
+                                          Dim header = Main.DataGridView.GetCellDisplayRectangle(column, -1, False)
+                                          Dim at As New MouseEventArgs(MouseButtons.Left, 1, header.X + 5, header.Y + 5, 0)
+                                          For Each name In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+                                              GetType(DataGridView).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main.DataGridView, {at})
+                                          Next
+                                          Pump()
+                                      End Sub
+                    Dim flags = Function(index As Integer) Main.DataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) CLng(r.Cells(index).Value)).ToArray
                     SelectRows("A3")
                     Main.gridKidoku.PerformClick()
-                    ' Mono's grid raises no content click for a header: the handler is called as Windows' would.
-                    Dim onClick = GetType(FormMain).GetMethod("DataGridView_CellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance)
-                    onClick.Invoke(Main, {Main.DataGridView, New DataGridViewCellEventArgs(0, -1)})
-                    Pump()
-                    Assert.Equal({1L, 1L, 0L}, Main.DataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) CLng(r.Cells(18).Value)).ToArray)
+                    clickHeader(0)
+                    Assert.Equal({1L, 1L, 0L}, flags(18))
+                    SelectRows("A3")
+                    Main.gridMarkOn2.PerformClick()
+                    ' The mark sort uses the marks the list was loaded with.
+                    SelectNode("購読")
+                    SelectNode("Alpha")
+                    clickHeader(1)
+                    Assert.Equal({2L, 0L, 0L}, flags(19))
                 End Sub)
         End Using
     End Sub
