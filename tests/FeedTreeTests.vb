@@ -150,7 +150,7 @@ Public Class FeedTreeTests
                            End Sub)
                     Main.TreeOptimize.PerformClick()
                     Assert.Equal("Alpha.dbファイルを最適化しました。", message)
-                    Assert.False(File.Exists(Path.Combine(Path.GetTempPath, "feedman_temp.db")))
+                    Assert.Empty(Directory.GetFiles(Path.GetTempPath, "*_temp.db"))
                     Assert.Equal(2L, Query("db/Alpha.db", "SELECT COUNT(*) FROM tItem"))
                     Assert.Equal("ok", Query("db/Alpha.db", "PRAGMA integrity_check"))
                 End Sub)
