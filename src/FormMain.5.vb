@@ -400,7 +400,7 @@ Partial Public Class FormMain
     '  WebBrowserメニュー[ページ縮小]
     '----------------------------------------------------------------------
     Public Sub tsmenuWebZoomOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmenuWebZoomOut.Click
-        intZoom -= 10
+        If intZoom > 10 Then intZoom -= 10
         For Each wb0 As WebBrowser In TabControl.SelectedTab.Controls
             wb0.Document.Body.Style = "zoom: " & intZoom.ToString & "%"
         Next

@@ -63,11 +63,11 @@ Partial Public Class FormMain
                     System.IO.Directory.Delete(strDirData & "\" & fncNodeHead(TreeView.SelectedNode.Text), True)
                     TreeView.SelectedNode.Remove()
                 Else 'サイト削除
-                    Dim nodWork As TreeNode = TreeView.SelectedNode
+                    Dim nodWork As TreeNode = TreeView.SelectedNode.Parent
                     System.IO.File.Delete(strDirData & "\" & strFolder & "\" & _
                     fncNodeHead(TreeView.SelectedNode.Text) & ".db")
                     TreeView.SelectedNode.Remove()
-                    Call subDispMidokuNF(TreeView.SelectedNode)
+                    Call subDispMidokuNF(nodWork)
                 End If
 
             End If
@@ -128,12 +128,14 @@ Partial Public Class FormMain
         Proc = System.Diagnostics.Process.Start(PsI)
         Dim strResult As String
         strResult = Proc.StandardOutput.ReadToEnd()
+        Proc.Close()
 
         PsI.Arguments = """" & strTemp & """" & " reindex"
 
         Proc = System.Diagnostics.Process.Start(PsI)
         Dim strResult2 As String
         strResult2 = Proc.StandardOutput.ReadToEnd()
+        Proc.Close()
 
         System.IO.File.Copy(strTemp, strFolder & "\" & strDbName, True)
         System.IO.File.Delete(strTemp)
@@ -512,8 +514,10 @@ Partial Public Class FormMain
         Next
 
         DataGridView.Enabled = False
-        DataGridView.CurrentCell = DataGridView.Rows(DataGridView.CurrentRow.Index).Cells(1)
-        DataGridView.CurrentCell = DataGridView.Rows(DataGridView.CurrentRow.Index).Cells(0)
+        If DataGridView.CurrentRow IsNot Nothing Then
+            DataGridView.CurrentCell = DataGridView.Rows(DataGridView.CurrentRow.Index).Cells(1)
+            DataGridView.CurrentCell = DataGridView.Rows(DataGridView.CurrentRow.Index).Cells(0)
+        End If
         DataGridView.Enabled = True
 
         For Each strFolders In hashWork.Keys

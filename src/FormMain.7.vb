@@ -33,9 +33,11 @@ Partial Public Class FormMain
         Next
 
         DataGridView.Enabled = False
-        ' Needs a current row. With none, CurrentRow is Nothing and this line throws.
-        DataGridView.CurrentCell = DataGridView.Rows(DataGridView.CurrentRow.Index).Cells(1)
-        DataGridView.CurrentCell = DataGridView.Rows(DataGridView.CurrentRow.Index).Cells(0)
+        ' The current cell is moved only when there is a current row.
+        If DataGridView.CurrentRow IsNot Nothing Then
+            DataGridView.CurrentCell = DataGridView.Rows(DataGridView.CurrentRow.Index).Cells(1)
+            DataGridView.CurrentCell = DataGridView.Rows(DataGridView.CurrentRow.Index).Cells(0)
+        End If
         DataGridView.Enabled = True
 
         For Each strChkFile In htDisp.Keys
@@ -130,8 +132,10 @@ Partial Public Class FormMain
         Next
 
         DataGridView.Enabled = False
-        DataGridView.CurrentCell = DataGridView.Rows(DataGridView.CurrentRow.Index).Cells(1)
-        DataGridView.CurrentCell = DataGridView.Rows(DataGridView.CurrentRow.Index).Cells(0)
+        If DataGridView.CurrentRow IsNot Nothing Then
+            DataGridView.CurrentCell = DataGridView.Rows(DataGridView.CurrentRow.Index).Cells(1)
+            DataGridView.CurrentCell = DataGridView.Rows(DataGridView.CurrentRow.Index).Cells(0)
+        End If
         DataGridView.Enabled = True
 
         For Each strChkFile In htDisp.Keys
@@ -605,7 +609,7 @@ Partial Public Class FormMain
                     nodUpdNode(-1 * intUpdXml(intUpdXmlFile)).ImageIndex = 1
 
                     ' フォルダを緑にする
-                    If nodUpdNode(-1 * intUpdXml(intUpdXmlFile)).Level = 2 Then
+                    If nodUpdNode(-1 * intUpdXml(intUpdXmlFile)).Level = 2 AndAlso nodUpdNode(-1 * intUpdXml(intUpdXmlFile)).Parent.Nodes.Cast(Of TreeNode).Count(Function(n) n.ImageIndex = 2) = 0 Then
                         nodUpdNode(-1 * intUpdXml(intUpdXmlFile)).Parent.SelectedImageIndex = 3
                         nodUpdNode(-1 * intUpdXml(intUpdXmlFile)).Parent.ImageIndex = 3
                     End If

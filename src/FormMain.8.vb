@@ -38,10 +38,8 @@ Partial Public Class FormMain
             End If
 
             'OPMLファイルのインポート処理
-            Call subOpmlImport(strPathOpml)
-
-            ' This message appears only when the import returned without raising an error.
-            MessageBox.Show("OPMLファイルをインポートしました。")
+            ' This message appears only when the import ended without an error.
+            If subOpmlImport(strPathOpml) Then MessageBox.Show("OPMLファイルをインポートしました。")
 
 
         Catch ex As Exception
@@ -50,7 +48,7 @@ Partial Public Class FormMain
 
     End Sub
 
-    Sub subOpmlImport(ByVal strPathOpml As String)
+    Function subOpmlImport(ByVal strPathOpml As String) As Boolean
 
         Dim intEncode As Integer
         Dim fsLoad
@@ -63,8 +61,8 @@ Partial Public Class FormMain
 
         Try
 
-            ' The flag stays 0 for the whole import and returns to 1 only after the tree is
-            ' rebuilt.
+            ' The flag stays 0 for the whole import and returns to 1 after the tree is rebuilt, or
+            ' after an error.
             intActiveFlag = 0
 
             '状態表示
@@ -136,17 +134,18 @@ Partial Public Class FormMain
 
             'DBからツリービュー作成
             Call subTreeView("", "")
+            subOpmlImport = True
 
+        Catch ex
+            Call subErrorMessage("FormMain/subOpmlImport", ex)
+        Finally
             intActiveFlag = 1
             'カーソルを元に戻す
             Me.Cursor = Cursors.Default
             tslblStatus.Text = ""
-
-        Catch ex
-            Call subErrorMessage("FormMain/subOpmlImport", ex)
         End Try
 
-    End Sub
+    End Function
 
     Private Sub tsmenuExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmenuExport.Click
 
@@ -155,9 +154,9 @@ Partial Public Class FormMain
         Dim dlg As New SaveFileDialog()
         Dim strOpml As String
         Dim strPathOpml As String
-        ' "R" gives the RFC 1123 date pattern used in the OPML head. Round-tripping through a
-        ' string drops fractions of a second.
-        Dim strDate As String = Format(CDate(System.DateTime.Now.ToString), "R")
+        ' "R" gives the RFC 1123 date pattern used in the OPML head, which is labelled GMT, so the
+        ' time is taken in UTC. Round-tripping through a string drops fractions of a second.
+        Dim strDate As String = Format(CDate(System.DateTime.UtcNow.ToString), "R")
         Dim fsSave As System.IO.StreamWriter
         Dim ex As Exception
 
@@ -198,7 +197,7 @@ Partial Public Class FormMain
 
                 'フォルダの処理
                 If nodNode1.Level = 1 And nodNode1.ImageIndex >= 3 Then
-                    strOpml &= ("<outline text=""" & fncNodeHead(nodNode1.Text) & """" & ">" & vbCrLf)
+                    strOpml &= ("<outline text=""" & fncNodeHead(nodNode1.Text).Replace("&", "&amp;").Replace("""", "&quot;").Replace("<", "&lt;").Replace(">", "&gt;") & """" & ">" & vbCrLf)
                     For Each nodNode2 In nodNode1.Nodes
                         'フォルダ以外の処理　既読TLは除く
                         If nodNode2.ImageIndex <= 2 Then
@@ -239,6 +238,8 @@ Partial Public Class FormMain
         Dim strDir As String
         Dim strUrl As String
         Dim strOpml As String
+        ' The name and the URL are escaped for the attributes; import decodes them again.
+        Dim strName As String = fncNodeHead(nodNode.Text).Replace("&", "&amp;").Replace("""", "&quot;").Replace("<", "&lt;").Replace(">", "&gt;")
 
         'フォルダ名
         strFolder = fncGetParentFolder(nodNode)
@@ -250,11 +251,11 @@ Partial Public Class FormMain
         strDir = (strDirData & "\" & strFolder).Trim("\")
 
         'TLのURL取得
-        strUrl = fncGetFeedURL(strDB, strDir)
+        strUrl = fncGetFeedURL(strDB, strDir).Replace("&", "&amp;").Replace("""", "&quot;").Replace("<", "&lt;").Replace(">", "&gt;")
 
         'OPML文字列作成
-        strOpml = ("<outline text=""" & fncNodeHead(nodNode.Text) & """" & _
-                   " title=" & """" & fncNodeHead(nodNode.Text) & """" & _
+        strOpml = ("<outline text=""" & strName & """" & _
+                   " title=" & """" & strName & """" & _
                    " type=" & """" & "rss" & """" & _
                    " xmlUrl=" & """" & strUrl & """" & "/>" & vbCrLf)
 

@@ -305,13 +305,13 @@ Partial Public Class FormMain
             End If
         End If
 
-        ' Focus goes back to each browser in the selected tab. Focus() is called again until
-        ' Focused reports True.
+        ' Focus goes back to each browser in the selected tab. Focus() is called once, as a
+        ' browser that cannot take focus never reports Focused.
         If intActiveFlag = 1 Then
             For Each ctlWebBrowser In TabControl.SelectedTab.Controls
-                Do While Not ctlWebBrowser.Focused
+                If Not ctlWebBrowser.Focused Then
                     ctlWebBrowser.Focus()
-                Loop
+                End If
             Next
         End If
 

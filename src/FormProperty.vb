@@ -48,8 +48,8 @@ Public Class FormProperty
         '-----------------------------------------------
         'データ更新
         '-----------------------------------------------
+        Dim DB As New SQLiteConnection("Version=3;Data Source=" & strDir & "\" & strDb & ";New=True;Compress=True;UTF8Encoding=True;")
         Try
-            Dim DB As New SQLiteConnection("Version=3;Data Source=" & strDir & "\" & strDb & ";New=True;Compress=True;UTF8Encoding=True;")
             DB.Open()
 
             SQL = DB.CreateCommand
@@ -76,11 +76,13 @@ Public Class FormProperty
             SQL.Parameters.AddWithValue("@ModDate", strNOW)
             SQL.ExecuteNonQuery()
 
-            DB.Close()
         Catch ex As Exception
-            ' A failed save is reported but not rethrown, so the dialog still closes and the tree
-            ' icon still takes the new flag.
+            ' A failed save is reported and the dialog stays open, so the tree icon keeps the
+            ' saved flag.
             subErrorMessage("FormProperty/btnOk_Click", ex)
+            Exit Sub
+        Finally
+            DB.Close()
         End Try
 
         ' Closing does not end this handler; the tree updates below still run.
@@ -153,9 +155,8 @@ Public Class FormProperty
             End While
         Finally
             recData.Close()
+            DB.Close()
         End Try
-
-        DB.Close()
 
         'txt設定
         '-------------------------------------

@@ -238,7 +238,7 @@ Module ModuleMain
 
             Dim strNewDBName As String
 
-            strNewDBName = ""
+            strNewDBName = "New.db"
             If strSiteName = "" Then
 
                 'オリジナルＤＢを仮名に移動
@@ -997,10 +997,11 @@ Module ModuleMain
                 htReturn.Item("SiteName") = fncGetElement(htReturn.Item("SiteName"), "<![CDATA[", "]]>", 1)
                 htReturn.Item("SiteURL") = fncGetElement(strWork(lngStart), "<link>", "</link>", 0)
                 ' Atom links are usually empty elements with an href attribute. The fallback takes
-                ' the first href= value up to the next space, with the quotes already stripped.
+                ' the href= value of the alternate link, or with none the first href= in the header,
+                ' up to the next space, with the quotes already stripped.
                 If htReturn.Item("SiteURL") = "" Then
                     htReturn.Item("SiteURL") = fncGetElement(strWork(lngStart), "alternate", "/>", 0)
-                    htReturn.Item("SiteURL") = fncGetElement(strWork(lngStart), "href=", " ", 0)
+                    htReturn.Item("SiteURL") = fncGetElement(If(htReturn.Item("SiteURL") = "", strWork(lngStart), htReturn.Item("SiteURL") & " "), "href=", " ", 0)
                 End If
                 htReturn.Item("Description") = fncGetElement(strWork(lngStart), "<subtitle>", "</subtitle>", 0)
                 htReturn.Item("Description") = fncGetElement(htReturn.Item("Description"), "<![CDATA[", "]]>", 1)
@@ -1719,10 +1720,10 @@ Module ModuleMain
                 arr = Split(strArrDef(i), ";")
                 ' Only keys listed in strArrDef are written, in that order.
                 If htConfig.ContainsKey(arr(0)) = True Then
-                    ' SPMode is written only when it is 1. Otherwise the line is left out, and the
-                    ' next start takes the default from strArrDef.
+                    ' SPMode is written only when it differs from its default. Otherwise the line is
+                    ' left out, and the next start takes the default from strArrDef.
                     If arr(0) = "SPMode" Then
-                        If htConfig(arr(0)) = 1 Then
+                        If htConfig(arr(0)) <> htDefault(arr(0)) Then
                             strinit += arr(0) & "=" & htConfig(arr(0)) & vbNewLine
                         End If
                     Else

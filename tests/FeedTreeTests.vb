@@ -4,7 +4,8 @@ Public Class FeedTreeTests
         Using server As New LocalServer
             server("/rss2.xml") = server.Rss20("Two", "A", "B")
             server("/rss1.xml") = server.Rss10("One", "C", "D", "E")
-            server("/atom.xml") = server.Atom("Atom", "F")
+            ' The feed's own link comes before the site link.
+            server("/atom.xml") = server.Atom("Atom", "F").Replace("<title>Atom</title>", "<title>Atom</title><link rel=""self"" href=""" & server.Root & "atom.xml""/>")
             Run(Sub()
                     For Each feed In {"rss2", "rss1", "atom"}
                         SelectNode("購読")
@@ -14,6 +15,7 @@ Public Class FeedTreeTests
                     Assert.Equal(3L, Query("db/One.db", "SELECT COUNT(*) FROM tItem"))
                     Assert.Equal(1L, Query("db/Atom.db", "SELECT COUNT(*) FROM tItem"))
                     Assert.Equal(server.Root & "pages/F", Query("db/Atom.db", "SELECT ItemUrl FROM tItem"))
+                    Assert.Equal(server.Root & "Atom", Query("db/Atom.db", "SELECT SiteUrl FROM tSite"))
                     Assert.Equal("Two (2)", Node("Two").Text)
                     Assert.Equal("One (3)", Node("One").Text)
                 End Sub)
@@ -99,11 +101,14 @@ Public Class FeedTreeTests
                         "<outline text=""Tech"">" & vbLf &
                         "<outline text=""Feed A"" type=""rss"" xmlUrl=""" & server.Root & "a.xml""/>" & vbLf &
                         "<outline text=""Feed B"" type=""rss"" xmlUrl=""" & server.Root & "b.xml""/>" & vbLf &
+                        "<outline type=""rss"" xmlUrl=""" & server.Root & "c.xml""/>" & vbLf &
                         "</outline>" & vbLf & "</body>" & vbLf & "</opml>" & vbLf)
                     Main.subOpmlImport("import.opml")
                     Dim folder = Node("Tech")
-                    Assert.Equal({"Feed A", "Feed B"}, folder.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).OrderBy(Function(t) t).ToArray)
+                    Assert.Equal({"Feed A", "Feed B", "New"}, folder.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).OrderBy(Function(t) t).ToArray)
                     Assert.Equal(server.Root & "b.xml", Query("db/Tech/Feed B.db", "SELECT RssUrl FROM tSite"))
+                    ' A feed without a name is kept under the new feed's name.
+                    Assert.Equal(server.Root & "c.xml", Query("db/Tech/New.db", "SELECT RssUrl FROM tSite"))
                     Main.tsbtnFold.PerformClick()
                     Assert.False(folder.IsExpanded)
                     Assert.True(Main.TreeView.Nodes(0).IsExpanded)
@@ -111,6 +116,45 @@ Public Class FeedTreeTests
                     Assert.True(folder.IsExpanded)
                     Main.treeFold.PerformClick()
                     Assert.False(folder.IsExpanded)
+                    ' A file that cannot be read is reported, and the window is left usable.
+                    Dim message = ""
+                    Expect(Sub(dlg)
+                               message = MessageText(dlg)
+                               Click(dlg, "OK")
+                           End Sub)
+                    Main.subOpmlImport("missing.opml")
+                    Assert.StartsWith("FormMain/subOpmlImport", message)
+                    Assert.Equal(1, intActiveFlag)
+                    Assert.Equal(Cursors.Default, Main.Cursor)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OpmlExportWritesEachFeedAsAWellFormedOutline()
+        Using server As New LocalServer
+            server("/a.xml") = server.Rss20("R&amp;D", "A1")
+            Run(Sub()
+                    Subscribe(server.Root & "a.xml?x=1&y=2")
+                    Dim opml = Path.GetFullPath("export.opml")
+                    File.Delete(opml)
+                    Dim title = ""
+                    Dim message = ""
+                    Expect(Sub(dlg)
+                               title = dlg.Text
+                               dlg.Controls.OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = opml
+                               Click(dlg, "Save")
+                           End Sub)
+                    Expect(Sub(dlg)
+                               message = MessageText(dlg)
+                               Click(dlg, "OK")
+                           End Sub)
+                    Main.tsmenuExport.PerformClick()
+                    Assert.Equal("OPMLファイルのエクスポート", title)
+                    Assert.Equal("OPMLファイルをエクスポートしました。", message)
+                    Dim outline = Xml.Linq.XDocument.Load(opml).Descendants("outline").Single
+                    Assert.Equal("R&D", outline.Attribute("text").Value)
+                    Assert.Equal(server.Root & "a.xml?x=1&y=2", outline.Attribute("xmlUrl").Value)
                 End Sub)
         End Using
     End Sub

@@ -67,6 +67,10 @@ Public Class ItemListTests
         Using server As New LocalServer
             server("/a.xml") = server.Rss20("Alpha", "A1", "A2", "A3")
             Run(Sub()
+                    ' The menu's shortcuts reach these items while the list is still empty.
+                    Main.tsmenuKidoku.PerformClick()
+                    Main.tsmenuMidoku.PerformClick()
+                    Main.tsmenuMarkOn1.PerformClick()
                     SubscribeAndSelect(server, "a.xml", "Alpha")
                     SelectRows("A1", "A3")
                     Main.gridKidoku.PerformClick()
