@@ -1,5 +1,5 @@
 ' Stand-in for the Mht page-saving library, which no package registry serves. It is written here
-' from its callers in FormMain.5.vb: SavePage writes a downloaded web page as an HTML file, and
+' from its callers in FormMain.Browser.vb: SavePage writes a downloaded web page as an HTML file, and
 ' SavePageArchive writes the page with the images, style sheets and scripts it uses as one MHTML
 ' file (MIME multipart/related). A failed download raises the WebClient's exception.
 Imports System.IO
