@@ -43,7 +43,7 @@ Public Class FormFind
             intFindSitePointer = -1
             strArrFindItem = New String() {}
             intFindItemPointer = 0
-            infFindCount = 0
+            intFindCount = 0
             intFindWorkFlag = 1
         End If
 
@@ -52,7 +52,7 @@ Public Class FormFind
             intFindSitePointer += 1
             If intFindSitePointer >= strArrFindSite.Length Then
                 intFindWorkFlag = 0
-                FormMain.tslblStatus.Text = "「" & strFindWord & "」の検索を終了しました。" & infFindCount & "件の記事が見つかりました。"
+                FormMain.tslblStatus.Text = "「" & strFindWord & "」の検索を終了しました。" & intFindCount & "件の記事が見つかりました。"
                 Exit Sub
             End If
             Dim strArrKey() As String = strArrFindSite(intFindSitePointer).Split("\"c)
@@ -74,8 +74,8 @@ Public Class FormFind
             End If
         Next
         intFindItemPointer += 1
-        infFindCount += 1
-        FormMain.tslblStatus.Text = "「" & strFindWord & "」" & infFindCount & "件目"
+        intFindCount += 1
+        FormMain.tslblStatus.Text = "「" & strFindWord & "」" & intFindCount & "件目"
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click

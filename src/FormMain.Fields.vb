@@ -10,7 +10,7 @@ Partial Public Class FormMain
 
 #Region "Variables	"
 
-#Region "a"
+#Region "Browsers and feed documents"
 	''' <summary>
 	''' Each browser is its own WithEvents field so Handles clauses can bind to its events, which a
 	''' list element cannot do.

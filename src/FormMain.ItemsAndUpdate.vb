@@ -495,9 +495,9 @@ Partial Public Class FormMain
     ' 更新
     Private Sub Timer_Upd_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Upd.Tick
 
-#Region "関数定義"
+#Region "変数定義"
         Dim intUpdXmlFile As Integer
-        Dim intUptFolderCount As Integer
+        Dim intUpdFolderCount As Integer
         Dim nodChild As TreeNode
         Dim strUpdXmlUrl As String
         Dim strCallTime As String = Format(CDate(DateTime.Now.ToString), "yyyy/MM/dd HH:mm:ss")
@@ -531,17 +531,17 @@ Partial Public Class FormMain
                         ' Level 2 is a feed inside a folder, so its parent folder icon is handled
                         ' too.
                         If nodUpdNode(-1 * intUpdXml(intUpdXmlFile)).Level = 2 Then
-                            intUptFolderCount = 0
+                            intUpdFolderCount = 0
                             For Each nodChild In nodUpdNode(-1 * intUpdXml(intUpdXmlFile)).Parent.Nodes
                                 If nodChild.ImageIndex = 2 Then
-                                    intUptFolderCount = intUptFolderCount + 1
+                                    intUpdFolderCount = intUpdFolderCount + 1
                                 End If
                             Next
                             ' The node being finished still shows image 2 here, because it is set
                             ' to 1 only below, so it counts itself. A count of 1 means it was the
                             ' last orange feed in its folder, and only then does the folder turn
                             ' green.
-                            If intUptFolderCount <= 1 Then
+                            If intUpdFolderCount <= 1 Then
                                 ' フォルダを緑にする
                                 nodUpdNode(-1 * intUpdXml(intUpdXmlFile)).Parent.SelectedImageIndex = 3
                                 nodUpdNode(-1 * intUpdXml(intUpdXmlFile)).Parent.ImageIndex = 3

@@ -140,7 +140,7 @@ Module ModuleMain
     Public intFindSitePointer As Integer
     Public intFindItemPointer As Integer
     Public strFindWord As String
-    Public infFindCount As Integer
+    Public intFindCount As Integer
     Public nodFindSelNode As TreeNode
     Public strArrFindSite() As String
     Public strArrFindItem() As String
