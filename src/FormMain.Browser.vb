@@ -213,7 +213,7 @@ Partial Public Class FormMain
     '  RSSダウンロード
     '----------------------------------------------------------------------
     Private Sub subXmlDocumentCompleted(ByVal intXmlNo As Integer, ByVal strXml As String)
-        Dim strNow As String = Format(CDate(DateTime.Now.ToString), "yyyy/MM/dd HH:mm:ss")
+        Dim strNow As String = Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss")
         Application.DoEvents()
         Dim intUpdIndex As Integer = intUpdXml(intXmlNo)
         If intConsoleFlag = 1 Then _
@@ -228,7 +228,7 @@ Partial Public Class FormMain
             End If
             subSetSiteInfo("", strXml, strUpdFileName, strUpdFolderName)
             subSetRSSFeed(strXml, strUpdFileName, strUpdFolderName)
-            intUpdXml(intXmlNo) = CInt(-1 * intUpdIndex)
+            intUpdXml(intXmlNo) = -1 * intUpdIndex
         End If
     End Sub
 

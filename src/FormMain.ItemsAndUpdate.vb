@@ -237,9 +237,8 @@ Partial Public Class FormMain
 
         subFlushKidoku()
 
-        ' 1 is DialogResult.OK. Button2 (Cancel) is the default, so pressing Enter alone deletes
-        ' nothing.
-        If MessageBox.Show("選択記事を削除しますか？", "記事の削除確認", MessageBoxButtons.OKCancel, MessageBoxIcon.None, MessageBoxDefaultButton.Button2) = 1 Then
+        ' Button2 (Cancel) is the default, so pressing Enter alone deletes nothing.
+        If MessageBox.Show("選択記事を削除しますか？", "記事の削除確認", MessageBoxButtons.OKCancel, MessageBoxIcon.None, MessageBoxDefaultButton.Button2) = DialogResult.OK Then
 
             For Each objRow In DataGridView.SelectedRows
                 htDisp(DataGridView.Item(16, objRow.Index).Value & "\" & DataGridView.Item(17, objRow.Index).Value) = htDisp(DataGridView.Item(16, objRow.Index).Value & "\" & DataGridView.Item(17, objRow.Index).Value) & (DataGridView.Item(5, objRow.Index).Value & ",")
@@ -500,7 +499,7 @@ Partial Public Class FormMain
         Dim intUpdFolderCount As Integer
         Dim nodChild As TreeNode
         Dim strUpdXmlUrl As String
-        Dim strCallTime As String = Format(CDate(DateTime.Now.ToString), "yyyy/MM/dd HH:mm:ss")
+        Dim strCallTime As String = Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss")
 #End Region
 
         ' An empty queue has nothing to hand out, so the run goes straight to finishing.

@@ -156,7 +156,7 @@ Partial Public Class FormMain
         Dim strPathOpml As String
         ' "R" gives the RFC 1123 date pattern used in the OPML head, which is labelled GMT, so the
         ' time is taken in UTC. Round-tripping through a string drops fractions of a second.
-        Dim strDate As String = Format(CDate(System.DateTime.UtcNow.ToString), "R")
+        Dim strDate As String = Format(DateTime.UtcNow, "R")
         Dim fsSave As System.IO.StreamWriter
         Dim ex As Exception
 

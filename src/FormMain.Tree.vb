@@ -185,9 +185,9 @@ Partial Public Class FormMain
     '全サイト更新処理
     Sub subAllUpdate()
         Dim nodNode As TreeNode
-        ReDim strUpdFolder(CInt(GetAllNodes(TreeView.Nodes).Count))
-        ReDim strUpdFile(CInt(GetAllNodes(TreeView.Nodes).Count))
-        ReDim nodUpdNode(CInt(GetAllNodes(TreeView.Nodes).Count))
+        ReDim strUpdFolder(GetAllNodes(TreeView.Nodes).Count)
+        ReDim strUpdFile(GetAllNodes(TreeView.Nodes).Count)
+        ReDim nodUpdNode(GetAllNodes(TreeView.Nodes).Count)
         intUpdFlag = 1
         intUpdPointer = 1
 
@@ -210,9 +210,9 @@ Partial Public Class FormMain
     '選択中フォルダのサイトを全て更新処理
     Private Sub subFolderUpdate(ByVal nodNode As System.Windows.Forms.TreeNode)
         Dim nodWork As TreeNode
-        ReDim strUpdFolder(CInt(GetAllNodes(nodNode.Nodes).Count))
-        ReDim strUpdFile(CInt(GetAllNodes(nodNode.Nodes).Count))
-        ReDim nodUpdNode(CInt(GetAllNodes(nodNode.Nodes).Count))
+        ReDim strUpdFolder(GetAllNodes(nodNode.Nodes).Count)
+        ReDim strUpdFile(GetAllNodes(nodNode.Nodes).Count)
+        ReDim nodUpdNode(GetAllNodes(nodNode.Nodes).Count)
         intUpdFlag = 1
         intUpdPointer = 1
 

@@ -53,7 +53,7 @@ Partial Public Class FormMain
 
 		' The new tab's index picks which of wb0 to wb9 receives the pop-up. A value outside 0 to
 		' 9 matches no case, so no browser is handed back.
-		Select Case CInt(fncNewTab(""))
+		Select Case fncNewTab("")
 
 			Case 0
 				' Handing back the tab's browser object makes the pop-up load in that tab.

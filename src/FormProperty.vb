@@ -7,7 +7,7 @@ Public Class FormProperty
         Dim strNOW, strDir, strDb, strFilter, strMemo, strFeedUrl, strSiteName, strSiteUrl As String
         Dim strHeadNode, strSQL As String
 
-        strNOW = Format(CDate(DateTime.Now.ToString), "yyyy/MM/dd HH:mm:ss")
+        strNOW = Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss")
 
         '親ノードの値からフォルダ名を取得
         strHeadNode = ""
@@ -146,12 +146,12 @@ Public Class FormProperty
             ' unchecked.
             While recData.Read()         'レコードを１行ずつ取り出す
                 intValidFlag = recData.GetValue(0)
-                strSiteName = CType(recData.GetString(1), String)
-                strSiteUrl = CType(recData.GetString(2), String)
-                strRssType = CType(recData.GetString(3), String)
-                strFeedUrl = CType(recData.GetString(4), String)
-                strFilter = CType(recData.GetString(5), String)
-                strMemo = CType(recData.GetString(6), String)
+                strSiteName = recData.GetString(1)
+                strSiteUrl = recData.GetString(2)
+                strRssType = recData.GetString(3)
+                strFeedUrl = recData.GetString(4)
+                strFilter = recData.GetString(5)
+                strMemo = recData.GetString(6)
             End While
         Finally
             recData.Close()

@@ -49,8 +49,7 @@ Module ModuleMain
         End Sub
 
         Private Sub LoadAsyncThread()
-            Dim dt As DateTime = DateTime.Now
-            Dim strDate = Format(CDate(dt.ToString), "yyyy/MM/dd HH:mm:ss")
+            Dim strDate As String = Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss")
             Try
                 Me.Load(url)
             Catch ex As Exception
@@ -277,7 +276,7 @@ Module ModuleMain
 
                 'フィード有効フラグ、サイト名称、サイトURLを更新
                 Dim dbCmd2 As SQLiteCommand = New SQLiteCommand()
-                Dim strDate As String = Format(CDate(DateTime.Now.ToString), "yyyy/MM/dd HH:mm:ss")
+                Dim strDate As String = Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss")
                 Dim dbConn2 As SQLiteConnection = New SQLiteConnection("Version=3;Data Source=" & strDirDB & "\" & strNewDBName & ";New=True;Compress=True;UTF8Encoding=True;")
                 dbConn2.Open()
                 dbCmd2 = dbConn2.CreateCommand()
@@ -592,7 +591,7 @@ Module ModuleMain
     End Function
     Public Sub fncSetRssValid(ByVal intValidFlag As Integer, ByVal strDBName As String, ByVal strDirDB As String)
         Dim sql As String
-        Dim strDate As String = Format(CDate(DateTime.Now.ToString), "yyyy/MM/dd HH:mm:ss")
+        Dim strDate As String = Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss")
         Dim dbConn As SQLiteConnection
         Dim dbCmd As SQLiteCommand = New SQLiteCommand()
 
@@ -610,7 +609,7 @@ Module ModuleMain
     End Sub
     Public Sub fncSetMemo(ByVal intItemNo As Integer, ByVal strMemo As String, ByVal strDBName As String, ByVal strDirDB As String)
         Dim sql As String
-        Dim strDate As String = Format(CDate(DateTime.Now.ToString), "yyyy/MM/dd HH:mm:ss")
+        Dim strDate As String = Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss")
         Dim dbConn As SQLiteConnection
         Dim dbCmd As SQLiteCommand = New SQLiteCommand()
 
@@ -755,7 +754,7 @@ Module ModuleMain
     End Sub
     Public Sub subChangeFeedURL(ByVal strFeedUrl As String, ByVal strDBName As String, ByVal strDirDB As String)
         Dim sql As String
-        Dim strDate As String = Format(CDate(DateTime.Now.ToString), "yyyy/MM/dd HH:mm:ss")
+        Dim strDate As String = Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss")
         Dim dbConn As SQLiteConnection
         Dim dbCmd As SQLiteCommand = New SQLiteCommand()
 
@@ -1156,7 +1155,7 @@ Module ModuleMain
         Dim dbCmd As SQLiteCommand = New SQLiteCommand()
         Dim dbConn As SQLiteConnection
         Dim sql As String
-        Dim strDate As String = Format(CDate(DateTime.Now.ToString), "yyyy/MM/dd HH:mm:ss")
+        Dim strDate As String = Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss")
         Dim strType As String = fncRssType(strXml)
         Dim htReturn As New Hashtable
 
@@ -1211,8 +1210,8 @@ Module ModuleMain
         Dim strFilter As String
         Dim words() As String
         Dim strType, strSql As String
-        Dim strDate As String = Format(CDate(DateTime.Now.ToString), "yyyy/MM/dd HH:mm:ss")
-        Dim strTarget As String = Format(CDate(DateTime.Now.ToString), "yyyy/MM/dd 00:00:00")
+        Dim strDate As String = Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss")
+        Dim strTarget As String = Format(DateTime.Now, "yyyy/MM/dd 00:00:00")
         Dim strPattern As String
         Dim blnMatch As Boolean
 
@@ -2351,7 +2350,7 @@ Module ModuleMain
         Dim strPubDate, strTmp, strNow, strWork As String
         Dim arrTmp() As String
 
-        strNow = Format(CDate(DateTime.Now.ToString), "yyyy-MM-dd")
+        strNow = Format(DateTime.Now, "yyyy-MM-dd")
         strTmp = strText
 
         strTmp = strTmp.Replace("[t]", FormMain.DataGridView.Rows(intRow).Cells(2).Value)
