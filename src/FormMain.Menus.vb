@@ -39,7 +39,7 @@ Partial Public Class FormMain
 
             'OPMLファイルのインポート処理
             ' This message appears only when the import ended without an error.
-            If subOpmlImport(strPathOpml) Then MessageBox.Show("OPMLファイルをインポートしました。")
+            If fncOpmlImport(strPathOpml) Then MessageBox.Show("OPMLファイルをインポートしました。")
 
 
         Catch ex As Exception
@@ -48,7 +48,7 @@ Partial Public Class FormMain
 
     End Sub
 
-    Function subOpmlImport(ByVal strPathOpml As String) As Boolean
+    Function fncOpmlImport(ByVal strPathOpml As String) As Boolean
 
         Dim intEncode As Integer
         Dim fsLoad
@@ -134,7 +134,7 @@ Partial Public Class FormMain
 
             'DBからツリービュー作成
             Call subTreeView("", "")
-            subOpmlImport = True
+            fncOpmlImport = True
 
         Catch ex
             Call subErrorMessage("FormMain/subOpmlImport", ex)

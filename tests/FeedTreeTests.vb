@@ -103,7 +103,7 @@ Public Class FeedTreeTests
                         "<outline text=""Feed B"" type=""rss"" xmlUrl=""" & server.Root & "b.xml""/>" & vbLf &
                         "<outline type=""rss"" xmlUrl=""" & server.Root & "c.xml""/>" & vbLf &
                         "</outline>" & vbLf & "</body>" & vbLf & "</opml>" & vbLf)
-                    Main.subOpmlImport("import.opml")
+                    Main.fncOpmlImport("import.opml")
                     Dim folder = Node("Tech")
                     Assert.Equal({"Feed A", "Feed B", "New"}, folder.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).OrderBy(Function(t) t).ToArray)
                     Assert.Equal(server.Root & "b.xml", Query("db/Tech/Feed B.db", "SELECT RssUrl FROM tSite"))
@@ -122,7 +122,7 @@ Public Class FeedTreeTests
                                message = MessageText(dlg)
                                Click(dlg, "OK")
                            End Sub)
-                    Main.subOpmlImport("missing.opml")
+                    Main.fncOpmlImport("missing.opml")
                     Assert.StartsWith("FormMain/subOpmlImport", message)
                     Assert.Equal(1, intActiveFlag)
                     Assert.Equal(Cursors.Default, Main.Cursor)
